@@ -9,8 +9,8 @@ Public Class frmMain
     Dim g As Graphics
     Dim gU As Graphics
     Dim ColorPerPixel As Integer
-    Dim ParameterFile As String
-    Public CurrentParameter As ParameterXML
+    Dim ParameterFile As String = "Parameter.xml"
+    Public CurrentParameter As ParameterXML = New ParameterXML()
     Dim RND As Random
     Dim LoadFlag As Boolean
     Dim StopFlag As Boolean
@@ -152,7 +152,7 @@ Public Class frmMain
 
 #End Region
 
-    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs)
+    Private Sub frmMain_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
         AddHandler TabControl1.DrawItem, New DrawItemEventHandler(AddressOf TabControl1_DrawItem)
         If File.Exists(ParameterFile) = False Then
             Dim f As FileStream = File.Create(ParameterFile)
@@ -169,11 +169,11 @@ Public Class frmMain
                 lbxParameter.Items.Add(CurrentParameter.CloneCopy())
                 SaveParameters()
             End If
-            ' Selecting index 0 raises lbxParameter_SelectedIndexChanged, which loads that set and
-            ' calls SetLabel. LoadFlag is still False here, so SetLabel does not yet draw through
-            ' gU.
-            lbxParameter.SelectedIndex = 0
         End If
+        ' Selecting index 0 raises lbxParameter_SelectedIndexChanged, which loads that set and
+        ' calls SetLabel. LoadFlag is still False here, so SetLabel does not yet draw through
+        ' gU.
+        lbxParameter.SelectedIndex = 0
         ' These two assignments raise the combo handlers, which run ChangeSize while LoadFlag is
         ' False. So the engine is initialised and the bitmap is created here rather than drawn
         ' into.
@@ -181,9 +181,29 @@ Public Class frmMain
         cbxPicSize.SelectedIndex = 1
         gU = AutoGraphics(picU)
         DrawInputUV()
+        ' Each term's area on the function picture is the place of its value label.
+        AreaUa = TermArea(lblau)
+        AreaUb = TermArea(lblbu)
+        AreaUc = TermArea(lblcu)
+        AreaFmax = TermArea(lblFmax)
+        AreaUd = TermArea(lbldu)
+        AreaUDiff = TermArea(lblDiffu)
+        AreaVa = TermArea(lblav)
+        AreaVb = TermArea(lblbv)
+        AreaVc = TermArea(lblcv)
+        AreaGmax = TermArea(lblGmax)
+        AreaVd = TermArea(lbldv)
+        AreaVDiff = TermArea(lblDiffv)
         ' From here on ChangeSize redraws instead of re-initialising the engine and the bitmap.
         LoadFlag = True
     End Sub
+
+    ''' <summary>
+    ''' The label's bounds in picFunction's coordinates, grown a little so the ring shows around it.
+    ''' </summary>
+    Private Function TermArea(ByVal lbl As Label) As Rectangle
+        Return Rectangle.Inflate(New Rectangle(lbl.Left - picFunction.Left, lbl.Top - picFunction.Top, lbl.Width, lbl.Height), 2, 4)
+    End Function
 
     Private Sub TabControl1_DrawItem(ByVal sender As Object, ByVal e As DrawItemEventArgs)
         Dim myTab As TabControl = CType(sender, TabControl)
@@ -237,7 +257,7 @@ Public Class frmMain
     End Sub
 
 #Region "Form"
-    Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs)
+    Private Sub frmMain_FormClosing(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosingEventArgs) Handles Me.FormClosing
         Delete()
     End Sub
 
@@ -614,11 +634,11 @@ Public Class frmMain
                     If (e.X >= 0 AndAlso e.X < pic2D.Width) AndAlso (e.Y >= 0 AndAlso e.Y < pic2D.Height) Then
                         If e.Y < 75 Then
                             ' The top half sets U and the bottom half V, each scaled by height
-                            ' above its half's baseline. y = 0 or y = 75 gives the full Umax, and
-                            ' y = 74 or y = 149 gives Umax / 75.
+                            ' above its half's baseline. y = 0 or y = 75 gives the full Umax or Vmax,
+                            ' and y = 74 or y = 149 gives Umax / 75 or Vmax / 75.
                             SetValueU1(e.X, (75 - e.Y) * CurrentParameter.Umax / 75.0)
                         ElseIf e.Y >= 75 Then
-                            SetValueV1(e.X, (75 - (e.Y - 75)) * CurrentParameter.Umax / 75.0)
+                            SetValueV1(e.X, (75 - (e.Y - 75)) * CurrentParameter.Vmax / 75.0)
                         End If
                     End If
                 Case 2

@@ -1,0 +1,27 @@
+Namespace My.Resources
+
+    ''' <summary>
+    ''' Reads the program's resources from My Project/Resources.resx.
+    ''' </summary>
+    Friend Module Resources
+
+        Private resourceMan As Global.System.Resources.ResourceManager
+
+        Friend ReadOnly Property ResourceManager() As Global.System.Resources.ResourceManager
+            Get
+                If Object.ReferenceEquals(resourceMan, Nothing) Then
+                    resourceMan = New Global.System.Resources.ResourceManager("simRD.Resources", GetType(Resources).Assembly)
+                End If
+                Return resourceMan
+            End Get
+        End Property
+
+        Friend ReadOnly Property imgFunction() As System.Drawing.Bitmap
+            Get
+                Return CType(ResourceManager.GetObject("imgFunction"), System.Drawing.Bitmap)
+            End Get
+        End Property
+
+    End Module
+
+End Namespace
