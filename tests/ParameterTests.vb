@@ -116,7 +116,6 @@ Public Class ParameterTests
                 ' The colour dialog opens on black.
                 OnDialog(Sub(d) d.DialogResult = DialogResult.OK)
                 Raise(f.lblUcolor, "Click", EventArgs.Empty)
-                Application.DoEvents()
                 Assert.Equal({0, 0, 0}, {f.CurrentParameter.U_RR, f.CurrentParameter.U_GG, f.CurrentParameter.U_BB})
                 Assert.Equal(Color.Black.ToArgb(), f.lblUcolor.BackColor.ToArgb())
                 Assert.Equal(Color.FromArgb(0, 0, 10).ToArgb(), Pixel(f.picU, 20, 20).ToArgb())

@@ -36,7 +36,10 @@ Module Program
                                     f.Show()
                                     Application.DoEvents()
                                     body(f)
-                                    If Not f.IsDisposed Then f.Close()
+                                    ' Closing frmMain frees the engine; no other form is left on screen.
+                                    For Each o As Form In Application.OpenForms.Cast(Of Form)().ToArray()
+                                        o.Close()
+                                    Next
                                 Catch ex As Exception
                                     failure = ex
                                 End Try
