@@ -232,6 +232,9 @@ Public Class frmMain
         e.Graphics.FillRectangle(backcolor, e.Bounds)
         Dim recF As RectangleF = New RectangleF(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, CType(e.Bounds.Height, Single))
         e.Graphics.DrawString(myItemText, e.Font, forecolor, recF, stFormat)
+        stFormat.Dispose()
+        ' Only the species brushes are new; the system brushes must not be disposed.
+        If e.State = DrawItemState.Selected AndAlso TabControl1.SelectedIndex < 2 Then backcolor.Dispose()
     End Sub
 
     ''' <summary>
@@ -240,6 +243,9 @@ Public Class frmMain
     ''' </summary>
     Private Sub SetDrawMode()
         Dim c As Integer = Screen.PrimaryScreen.BitsPerPixel
+        ' The old bitmap and its Graphics are freed; pic2D takes the new bitmap below.
+        If g IsNot Nothing Then g.Dispose()
+        If BMP IsNot Nothing Then BMP.Dispose()
         If c = 32 Then
             BMP = New Bitmap(pic2D.Width, pic2D.Height, Drawing.Imaging.PixelFormat.Format32bppRgb)
             ColorPerPixel = 4
@@ -441,6 +447,7 @@ Public Class frmMain
                     pen.Color = Color.FromArgb(p.V_RR, p.V_GG, p.V_BB)
                     g.DrawLine(pen, i, 150, i, 150 - dataV(i))
                 Next
+                pen.Dispose()
                 p = Nothing
             Case 2
                 SetView(CurrentParameter.Parameter)
@@ -458,16 +465,17 @@ Public Class frmMain
                 Marshal.Copy(ptrB, dataB, 0, BMP.Width * BMP.Height)
                 Dim bmdt As Drawing.Imaging.BitmapData = BMP.LockBits(New Rectangle(0, 0, BMP.Width, BMP.Height), Drawing.Imaging.ImageLockMode.WriteOnly, _
                                                                   BMP.PixelFormat)
-                Dim ByteNum As Integer = BMP.Width * BMP.Height * ColorPerPixel
+                Dim ByteNum As Integer = bmdt.Stride * BMP.Height
                 Dim rgbValues(ByteNum - 1) As Byte
                 For i As Integer = 0 To BMP.Height - 1
                     For j As Integer = 0 To BMP.Width - 1
                         Dim PixelNum As Integer = i * BMP.Width + j
-                        Dim ColorNum As Integer = PixelNum * ColorPerPixel
+                        Dim ColorNum As Integer = i * bmdt.Stride + j * ColorPerPixel
                         ' GDI+ stores 24- and 32-bit RGB pixels in memory as blue, green, red, so
                         ' the channels are written in that order. In 32-bit mode the fourth byte
                         ' stays zero, which Format32bppRgb ignores. For example, at 128 wide and 4
                         ' bytes per pixel, row 2, column 3 is pixel 259, at bytes 1036 to 1038.
+                        ' Rows start Stride bytes apart, as 24-bit rows are padded to four bytes.
                         rgbValues(ColorNum) = dataB(PixelNum)
                         rgbValues(ColorNum + 1) = dataG(PixelNum)
                         rgbValues(ColorNum + 2) = dataR(PixelNum)
@@ -870,6 +878,7 @@ Public Class frmMain
                 g.FillEllipse(New SolidBrush(Color.FromArgb(80, Color.Gray)), AreaVDiff)
                 g.DrawEllipse(Pens.Black, AreaVDiff)
         End Select
+        g.Dispose()
     End Sub
 
     ''' <summary>

@@ -28,7 +28,7 @@ Public Class frmOption
     ''' </summary>
     Private Sub SetIncrement(ByVal Num As NumericUpDown)
         Dim s() As String
-        Dim num_s As String = Num.Value.ToString
+        Dim num_s As String = Num.Value.ToString(Globalization.CultureInfo.InvariantCulture)
         Dim n As Integer
         ' A value with no fractional part has no "." and yields one piece, so n stays 0.
         s = num_s.Split("."c)

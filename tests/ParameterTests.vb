@@ -143,6 +143,8 @@ Public Class ParameterTests
     <Fact>
     Sub TheOptionDialogTakesStableStepsOnlyAndCancelChangesNothing()
         Run(Sub(f)
+                ' With a decimal comma, the steps still follow the decimals.
+                Threading.Thread.CurrentThread.CurrentCulture = New Globalization.CultureInfo("de-DE")
                 Dim o As frmOption = Forms.frmOption
                 OnDialog(Sub(d)
                              o.numdx.Value = 0.1D
@@ -157,6 +159,7 @@ Public Class ParameterTests
                              o.OK_Button.PerformClick()
                          End Sub)
                 f.OptionToolStripMenuItem.PerformClick()
+                Assert.Equal({1, 1}, {o.numdt.DecimalPlaces, o.numdx.DecimalPlaces})
                 With f.CurrentParameter
                     Assert.Equal({0.1, 0.5, 3}, {.dt, .dx, .Umax})
                     Assert.Equal({60, 60, 70, 100, 50}, {.U_RNDmin, .U_RNDmax, .V_RNDmin, .V_RNDmax, .Interval})
