@@ -230,7 +230,7 @@ Public Class frmMain
         stFormat.Alignment = StringAlignment.Center
         stFormat.LineAlignment = StringAlignment.Center
         e.Graphics.FillRectangle(backcolor, e.Bounds)
-        Dim recF As RectangleF = New RectangleF(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, CType(e.Bounds.Height, Single))
+        Dim recF As RectangleF = New RectangleF(e.Bounds.X, e.Bounds.Y, e.Bounds.Width, e.Bounds.Height)
         e.Graphics.DrawString(myItemText, e.Font, forecolor, recF, stFormat)
         stFormat.Dispose()
         ' Only the species brushes are new; the system brushes must not be disposed.
