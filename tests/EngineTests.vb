@@ -1,7 +1,7 @@
 Imports System.Runtime.InteropServices
 
 ''' <summary>
-''' The rules of the engine CppRD that the jobs rest on, through frmMain's own entry points.
+''' The rules of the engine CppRD that the program rests on, through frmMain's own entry points.
 ''' </summary>
 Public Class EngineTests
 
